@@ -7,6 +7,7 @@ Imports System.Web.UI.WebControls
 Namespace ASP
     Public Class op_labbillrefund_aspx
         Inherits Global.Billing_LabBillRefund
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
@@ -133,7 +134,7 @@ Namespace ASP
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "ddlrefundtype"
             ctrl.CssClass = "Mandatory"
-            CType(ctrl, IAttributeAccessor).SetAttribute("Style", "width:80px;width: 10%;margin-right: 1%;margin-left: 2%;")
+            CType(ctrl, IAttributeAccessor).SetAttribute("Style", "width: 10%;margin-right: 1%;margin-left: 2%;")
             ctrl.Width = New Unit(80, UnitType.Pixel)
             Me.__BuildControlRefundTypeItems(ctrl.Items)
             result = ctrl
