@@ -17,7 +17,6 @@ Partial Class Billing_LabBillRefund
         Try
             Dim genFun As New GenFunction
             genFun.CheckSession()
-            If Not IsPostBack Then
                 Dim HospitalDtoData As New Cylaza.Mediware.CAS.Core.HospitalDto
                 Dim HospitalBllData As New Cylaza.Mediware.CAS.Domain.HospitalBLL
                 Dim HospitalDtoDataCriteria As New Criteria
@@ -25,6 +24,7 @@ Partial Class Billing_LabBillRefund
                 HospitalDtoData = HospitalBllData.Retrieve(HospitalDtoDataCriteria).ElementAtOrDefault(0)
 
                 decimalCount = Convert.ToDecimal(HospitalDtoData.HospitalDecimal)
+            If Not IsPostBack Then
 
                 '---condition from OP refund screem
                 If (Request.Item("from") = "opref") Then

@@ -1,7 +1,8 @@
 ' Writes the page's string resource, which ASP.NET's compiler makes from the .aspx, as a Win32 .res file
 ' (type &HEBB, name 101) for App.vbproj to embed. Usage: ResWriter <text file> <.res file>.
 ' The text file holds the pieces in offset order, each after a marker line "@@ <offset> <size> <where>";
-' each piece is padded with spaces to its size, so the offsets in the generated page class keep their values.
+' each piece is padded to its size with spaces at the start of its last line (a piece may end inside a script's string),
+' so the offsets in the generated page class keep their values.
 Imports System.IO
 Imports System.Text
 
@@ -18,15 +19,14 @@ Module ResWriter
                 Continue For
             End If
             If lines IsNot Nothing Then
-                Dim bytes As Byte() = Encoding.UTF8.GetBytes(String.Join(vbLf, lines))
-                If bytes.Length > size Then
-                    Console.Error.WriteLine("{0}: error: the piece at offset {1} has {2} bytes, more than its size {3}", args(0), data.Length, bytes.Length, size)
+                Dim text As String = String.Join(vbLf, lines)
+                Dim padding As Integer = size - Encoding.UTF8.GetByteCount(text)
+                If padding < 0 Then
+                    Console.Error.WriteLine("{0}: error: the piece at offset {1} has {2} bytes more than its size {3}", args(0), data.Length, -padding, size)
                     Return 1
                 End If
+                Dim bytes As Byte() = Encoding.UTF8.GetBytes(text.Insert(text.LastIndexOf(vbLf) + 1, New String(" "c, padding)))
                 data.Write(bytes, 0, bytes.Length)
-                For i As Integer = bytes.Length To size - 1
-                    data.WriteByte(32)
-                Next
             End If
             If line = Marker Then Exit For
             Dim fields As String() = line.Split(" "c)

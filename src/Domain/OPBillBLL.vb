@@ -56,7 +56,7 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         ''' <summary>The bill's lab items; rfn_qty is the quantity still refundable and the amounts are those of refunding all of it.</summary>
         Public Function GetBillItem(ByVal bmcSlno As String, ByVal outletCode As String) As DataTable
-            Return GetTable("SELECT bmc_cnt, lb_code, pdc_desc, lbc_desc, pdn_qty, rfn_qty, pdn_rate, bmn_disper, disamt, rfn_qty * pdn_rate - disamt AS refundamt, " &
+            Return GetTable("SELECT bmc_cnt, lb_code, pdc_desc, lbc_desc, pdn_qty, rfn_qty, pdn_rate, bmn_disper, disamt, ROUND(rfn_qty * pdn_rate, hon_decimal) - disamt AS refundamt, " &
                             "CASE WHEN rpc_scheme = 'Y' THEN ROUND((rfn_qty * pdn_rate - disamt) * bmn_deductper / 100, hon_decimal) ELSE 0 END AS deduct, " &
                             "CASE WHEN rpc_scheme = 'Y' THEN ROUND((rfn_qty * pdn_rate - disamt) * rpn_copaymentper / 100, hon_decimal) ELSE 0 END AS copay, " &
                             "bmc_coll, pd_code, bmn_deductper, rpn_copaymentper, rpc_scheme, CASE WHEN rpc_scheme = 'Y' THEN @mark ELSE '' END AS img, " &
