@@ -10,7 +10,7 @@ PGPORT=${PGPORT:-5432}
 PORT=${PORT:-8080} FCGI_PORT=${FCGI_PORT:-9000}
 TEST_PORT=${TEST_PORT:-8081} TEST_FCGI_PORT=${TEST_FCGI_PORT:-9001}
 
-db() { PGHOST=127.0.0.1 PGPORT=$PGPORT PGUSER=labbilling PGPASSWORD=labbilling psql "$@"; }
+db() { PGOPTIONS='-c client_min_messages=warning' PGHOST=127.0.0.1 PGPORT=$PGPORT PGUSER=labbilling PGPASSWORD=labbilling psql "$@"; }
 
 database_up() {
     if ! pg_isready -q -h 127.0.0.1 -p "$PGPORT"; then
