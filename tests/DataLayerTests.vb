@@ -63,7 +63,7 @@ Public Class DataLayerTests
     End Sub
 
     <Fact>
-    Public Sub WhatIsRefundableDropsAfterASaveAndComesBackAfterACancel()
+    Public Sub WhatIsRefundableDropsAfterASaveAndComesBackAfterALoggedCancel()
         Dim before As DataTable = bll.GetBillItem("LB0001", "OU1")
         Assert.Equal(2D, CDec(before.Rows(1)("rfn_qty")))
         Assert.Equal(80D, CDec(before.Rows(1)("disamt")))
@@ -78,6 +78,7 @@ Public Class DataLayerTests
         Assert.True(Cancel(slno, "1", "2"))
         Assert.Equal(2D, CDec(bll.GetBillItem("LB0001", "OU1").Rows(1)("rfn_qty")))
         Assert.Equal("C", bll.LoadPatientDetails(slno).Rows(0)("RFC_CANCEL"))
+        Assert.Equal("REFUND C ADMIN H1", Scalar("SELECT apc_type || ' ' || apc_action || ' ' || us_code || ' ' || apc_mhcode FROM app_log"))
     End Sub
 
     <Fact>
@@ -115,13 +116,6 @@ Public Class DataLayerTests
         Assert.Equal(0, bll.GetOPDayClose(slno, "CN1", "OU1"))
         Execute("INSERT INTO cash_close VALUES ('CN1', 'OU1', '2026-12-10')")
         Assert.Equal(1, bll.GetOPDayClose(slno, "CN1", "OU1"))
-    End Sub
-
-    <Fact>
-    Public Sub ACancelWritesTheApplicationLog()
-        Dim slno As String = SaveRefund("LB0001", "OU1", "CN1", "000001", 1, 0)
-        Assert.True(Cancel(slno, "1"))
-        Assert.Equal("REFUND C ADMIN H1", Scalar("SELECT apc_type || ' ' || apc_action || ' ' || us_code || ' ' || apc_mhcode FROM app_log"))
     End Sub
 
     <Fact>
