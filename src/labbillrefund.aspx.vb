@@ -193,6 +193,9 @@ Partial Class Billing_LabBillRefund
         Dim Detladtrecord(), opRefund_Master(), tmpDetlArray() As String, refDates As String
         Dim YearName As String
         Try
+            If System.Web.HttpContext.Current.Session("UserCode") Is Nothing Then
+                Return Nothing
+            End If
             Dim Detladtrecords As String = paramData("labrefdetl").ToString
 
             Detladtrecord = Detladtrecords.Split(":"c)
@@ -219,13 +222,13 @@ Partial Class Billing_LabBillRefund
             opRefundData.DMC_SLNO = opRefund_Master(7)
             opRefundData.RC_CODE = opRefund_Master(8)
             opRefundData.RFC_CANCEL = opRefund_Master(9)
-            opRefundData.US_CODE = opRefund_Master(10)
-            opRefundData.OU_CODE = opRefund_Master(11)
+            opRefundData.US_CODE = System.Web.HttpContext.Current.Session("UserCode")
+            opRefundData.OU_CODE = System.Web.HttpContext.Current.Session("OutletCode")
             opRefundData.RF_NO = opRefund_Master(12)
             refDates = opRefund_Master(13) + " " + TimeOfDay.ToString("hh:mm:ss tt")
             genFun.ConvertToDate(refDates, refDate, "dd/MM/yyyy hh:mm:ss tt")
             opRefundData.RFD_DATE = refDate
-            opRefundData.CN_CODE = opRefund_Master(14)
+            opRefundData.CN_CODE = System.Web.HttpContext.Current.Session("CounterCode")
             opRefundData.RFC_COLLPRINT = opRefund_Master(15)
 
             opRefundData.RPN_RTPTPAYABLE = opRefund_Master(16).Trim()
@@ -250,7 +253,7 @@ Partial Class Billing_LabBillRefund
             genFun.ConvertToDate(opRefund_Master(28), expdate, "dd/MM/yyyy")
             opRefundData.RFD_EXPDATE = expdate
             opRefundData.RFC_CU_CODE = opRefund_Master(29)
-            opRefundData.MH_CODE = opRefund_Master(30)
+            opRefundData.MH_CODE = System.Web.HttpContext.Current.Session("HoCode")
             opRefundData.RFC_MACHINE = genFun.GetClientIPAddress()
             opRefundData.RFC_OSUSER = Environment.UserName
             opRefundData.RFC_MODULE = opRefund_Master(31)
@@ -283,13 +286,13 @@ Partial Class Billing_LabBillRefund
                 opRefundDtlData.RFN_NETAMT = tmpDetlArray(9).Trim()
                 opRefundDtlData.RFC_CANCEL = tmpDetlArray(10)
                 opRefundDtlData.BMC_SLNO = tmpDetlArray(11)
-                opRefundDtlData.US_CODE = tmpDetlArray(12)
+                opRefundDtlData.US_CODE = opRefundData.US_CODE
                 opRefundDtlData.RPC_SCHEME = tmpDetlArray(13)
 
                 opRefundDtlData.RPN_RTCOPAYMENT = tmpDetlArray(14).Trim()
                 opRefundDtlData.RPN_RTDEDUCT = tmpDetlArray(15).Trim()
 
-                opRefundDtlData.MH_CODE = tmpDetlArray(16)
+                opRefundDtlData.MH_CODE = opRefundData.MH_CODE
                 opRefundDtlData.RFC_IPOPPKCODE = tmpDetlArray(17)
                 opRefundDtlData.RFC_IPOPPACKAGE = tmpDetlArray(18)
                 opRefundDtlData.billcategory = "InsertBillDetl"
@@ -313,7 +316,7 @@ Partial Class Billing_LabBillRefund
                     Else
                         billcountercode = System.Web.HttpContext.Current.Session("CounterCode")
                     End If
-                    retval.Add("billno", BillingBLL.GetLabRefundNo("C", billcountercode, dt1.Rows(0)("BLC_BILLNO").ToString()))
+                    retval.Add("billno", BillingBLL.GetLabRefundNo(opRefundData.RFC_CACR, billcountercode, dt1.Rows(0)("BLC_BILLNO").ToString()))
 
                 End If
             End If
@@ -462,6 +465,8 @@ Partial Class Billing_LabBillRefund
                     If CancelLabBillRefund() = True Then
                         _genFun.RunScript(Me, "ShowError('Warning','Successfully Cancel Refund.');", False)
                         LoadRefund(hdnrfcslno.Value)
+                    Else
+                        _genFun.RunScript(Me, "ShowError('Warning','The refund could not be cancelled.');", False)
                     End If
                 Else
                     _genFun.RunScript(Me, "ShowError('Warning','Deletion not Possible Cash Close is done.');", False)

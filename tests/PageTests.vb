@@ -79,13 +79,14 @@ Public Class PageTests
 
     <Fact>
     Public Sub SavingThroughThePageMethodStoresTheRefundAndAnswersTheNextNumber()
-        browser.SignIn()
+        ' Signed in again as another user while the page, whose script posts ADMIN, was open: the refund is the session user's.
+        browser.SignIn("CLERK")
         Dim answer As String = SaveAllOfBill1001()
         Assert.Contains("""billno"":""000002""", answer)
         Assert.Contains("""billdate"":""10/12/2026""", answer)
         Assert.Contains("""success"":""True""", answer)
-        Assert.Equal("H1" & Date.Now.Year & "000001 000001 2026-12-10 820.00 ADMIN", Scalar("SELECT rfc_slno || ' ' || rf_no || ' ' || CAST(rfd_date AS date) || ' ' || rfn_netamt || ' ' || us_code FROM lab_refund"))
-        Assert.Equal(2L, Scalar("SELECT COUNT(*) FROM lab_refund_item"))
+        Assert.Equal("H1" & Date.Now.Year & "000001 000001 2026-12-10 820.00 CLERK", Scalar("SELECT rfc_slno || ' ' || rf_no || ' ' || CAST(rfd_date AS date) || ' ' || rfn_netamt || ' ' || us_code FROM lab_refund"))
+        Assert.Equal(2L, Scalar("SELECT COUNT(*) FROM lab_refund_item WHERE us_code = 'CLERK'"))
     End Sub
 
     <Fact>

@@ -8,10 +8,10 @@ Public Class SiteClient
     Private ReadOnly client As New HttpClient(New HttpClientHandler With {.CookieContainer = New CookieContainer, .AllowAutoRedirect = False}) With {
         .BaseAddress = New Uri(If(Environment.GetEnvironmentVariable("SITE_URL"), "http://127.0.0.1:8081/"))}
 
-    ''' <summary>Signs in through the stand-in sign-in with the sample's codes.</summary>
-    Public Sub SignIn()
+    ''' <summary>Signs in through the stand-in sign-in with the sample's codes, as ADMIN unless another user code is given.</summary>
+    Public Sub SignIn(Optional ByVal userCode As String = "ADMIN")
         Send(HttpMethod.Post, "Login.aspx", New FormUrlEncodedContent(New Dictionary(Of String, String) From {
-            {"UserCode", "ADMIN"}, {"HoCode", "H1"}, {"OutletCode", "OU1"}, {"CounterCode", "CN1"}}))
+            {"UserCode", userCode}, {"HoCode", "H1"}, {"OutletCode", "OU1"}, {"CounterCode", "CN1"}}))
     End Sub
 
     Public Function Send(ByVal method As HttpMethod, ByVal path As String, ByVal content As HttpContent) As HttpResponseMessage
