@@ -17,13 +17,13 @@ Partial Class Billing_LabBillRefund
         Try
             Dim genFun As New GenFunction
             genFun.CheckSession()
-                Dim HospitalDtoData As New Cylaza.Mediware.CAS.Core.HospitalDto
-                Dim HospitalBllData As New Cylaza.Mediware.CAS.Domain.HospitalBLL
-                Dim HospitalDtoDataCriteria As New Criteria
+            Dim HospitalDtoData As New Cylaza.Mediware.CAS.Core.HospitalDto
+            Dim HospitalBllData As New Cylaza.Mediware.CAS.Domain.HospitalBLL
+            Dim HospitalDtoDataCriteria As New Criteria
 
-                HospitalDtoData = HospitalBllData.Retrieve(HospitalDtoDataCriteria).ElementAtOrDefault(0)
+            HospitalDtoData = HospitalBllData.Retrieve(HospitalDtoDataCriteria).ElementAtOrDefault(0)
 
-                decimalCount = Convert.ToDecimal(HospitalDtoData.HospitalDecimal)
+            decimalCount = Convert.ToDecimal(HospitalDtoData.HospitalDecimal)
             If Not IsPostBack Then
 
                 '---condition from OP refund screem
