@@ -413,7 +413,6 @@ Partial Class Billing_LabBillRefund
         Dim ApplogDtoData As New ApplogDto
         Dim opRefundData As New LabRefundDto
         Dim BillingBLL As New OPBillBLL
-        Dim v As String
         Dim hdfValue As HtmlInputHidden
         Dim t As Integer
         Try
@@ -439,7 +438,6 @@ Partial Class Billing_LabBillRefund
                 Dim opRefundDtlData As New LabRefundDto
 
                 hdfValue = DirectCast(gvBillRefund.Rows(t).Cells(0).FindControl("hdnbmccnt"), HtmlInputHidden)
-                v = hdfValue.Value
                 opRefundDtlData.RFC_CANCEL = "C"
                 opRefundDtlData.RFC_SLNO = hdnrfcslno.Value
 
