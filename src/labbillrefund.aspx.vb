@@ -64,7 +64,7 @@ Partial Class Billing_LabBillRefund
                 End If
                 hdnfinyear.Value = GetFinYear()
                 If Request.Item("rfslno") <> "" Then
-                    LoadRefund(Request.Item("rfslno").ToString)
+                    LoadRefund(Request.Item("rfslno"))
                 End If
             End If
         Catch ex As Exception
@@ -92,7 +92,7 @@ Partial Class Billing_LabBillRefund
             If currentmonth = 1 Then
                 retFinYear = fromdate.Year
             Else
-                If Convert.ToInt32(fromdate.Month) >= currentmonth Then
+                If fromdate.Month >= currentmonth Then
                     retFinYear = fromdate.ToString("yy") & (Convert.ToInt64(fromdate.ToString("yy")) + 1).ToString
                 Else
                     retFinYear = (Convert.ToInt64(fromdate.ToString("yy")) - 1).ToString & fromdate.ToString("yy")
@@ -196,7 +196,7 @@ Partial Class Billing_LabBillRefund
             If System.Web.HttpContext.Current.Session("UserCode") Is Nothing Then
                 Return Nothing
             End If
-            Dim Detladtrecords As String = paramData("labrefdetl").ToString
+            Dim Detladtrecords As String = paramData("labrefdetl")
 
             Detladtrecord = Detladtrecords.Split(":"c)
             For Each r As String In Detladtrecord
@@ -204,7 +204,7 @@ Partial Class Billing_LabBillRefund
                     arrData.Add(r)
                 End If
             Next
-            Dim opRefund_Masters As String = paramData("labrefmast").ToString
+            Dim opRefund_Masters As String = paramData("labrefmast")
             opRefund_Master = opRefund_Masters.Split(","c)
             opRefundData = New LabRefundDto
             opRefundData.RFC_CACR = opRefund_Master(0)
@@ -421,7 +421,7 @@ Partial Class Billing_LabBillRefund
             opRefundData.RFC_CANCEL = "C"
             ApplogDtoData.APC_MODULE = "LB"
             ApplogDtoData.APC_DOCNO = lblBillNo.InnerText
-            ApplogDtoData.APD_DOCDATE = CDate(CDate(lblBillDate.InnerText + " " + TimeOfDay.ToString("hh:mm:ss tt")).ToString("dd/MM/yyyy hh:mm:ss tt"))
+            ApplogDtoData.APD_DOCDATE = CDate(lblBillDate.InnerText + " " + TimeOfDay.ToString("hh:mm:ss tt"))
             ApplogDtoData.APC_TYPE = "REFUND"
             ApplogDtoData.APC_BEFORE = ddlrefundtype.SelectedItem.Text & " BILL " & lblBillNo.InnerText & "," & lblPatientRefundable.InnerText
             ApplogDtoData.APC_ACTION = "C"
