@@ -48,10 +48,8 @@ Partial Class Billing_LabBillRefund
                 If dt1.Rows.Count > 0 Then
                     Dim dtRefundDate As String = CDate(BillingBLL.GetRefundDate(dt1.Rows(0)("bc_code").ToString())).ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
 
-                    Dim beforedatestr As String
                     Dim beforedate As Date
-                    beforedatestr = dtRefundDate
-                    _genFun.ConvertToDate(beforedatestr, beforedate, "dd/MM/yyyy")
+                    _genFun.ConvertToDate(dtRefundDate, beforedate, "dd/MM/yyyy")
                     lblBillDate.InnerText = beforedate.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
 
                     If dt1.Rows(0)("BLC_BILLNO").ToString = "O" Then
@@ -115,10 +113,8 @@ Partial Class Billing_LabBillRefund
             If dt1.Rows.Count > 0 Then
                 Dim dtRefundDate As String = CDate(BillingBLL.GetRefundDate(dt1.Rows(0)("bc_code").ToString())).ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
 
-                Dim beforedatestr As String
                 Dim beforedate As Date
-                beforedatestr = dtRefundDate
-                _genFun.ConvertToDate(beforedatestr, beforedate, "dd/MM/yyyy")
+                _genFun.ConvertToDate(dtRefundDate, beforedate, "dd/MM/yyyy")
                 lblBillDate.InnerText = beforedate.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
                 If dt1.Rows(0)("BLC_BILLNO").ToString = "O" Then
                     countercode = Session("OutletCode")
@@ -305,10 +301,8 @@ Partial Class Billing_LabBillRefund
                 If dt1.Rows.Count > 0 Then
                     Dim dtRefundDate As String = CDate(BillingBLL.GetRefundDate(dt1.Rows(0)("bc_code").ToString())).ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
 
-                    Dim beforedatestr As String
                     Dim beforedate As Date
-                    beforedatestr = dtRefundDate
-                    genFun.ConvertToDate(beforedatestr, beforedate, "dd/MM/yyyy")
+                    genFun.ConvertToDate(dtRefundDate, beforedate, "dd/MM/yyyy")
 
                     retval.Add("billdate", beforedate.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture))
                     If dt1.Rows(0)("BLC_BILLNO").ToString = "O" Then
